@@ -175,7 +175,7 @@ namespace CSWebCamExampleWPF
 
         private void cmdOrderLicense_Click(object sender, RoutedEventArgs e)
         {
-            System.Diagnostics.Process.Start("https://www.vendor.example/developers/cs-video-player/?cmd=order");
+            System.Diagnostics.Process.Start("https://www.vendor.example/developers/cs-webcam/?cmd=order");
         }
     }
 }
