@@ -42,7 +42,6 @@ namespace CSWebCam
         private SynchronizationContext _context;
         private PicView _picView;
         private ID3Tags _tags = new ID3Tags();
-        private Process _process;
         private readonly List<Process> _processes = new List<Process>();
 
         public async Task Init(string userName, string regKey, string libsPath)
@@ -76,7 +75,7 @@ namespace CSWebCam
             }
             args.Append($" -map 0:v -vf format={DispWinPixFmt},scale={width}:{height} -pix_fmt bgra -f rawvideo pipe:1");
 
-            var process = _process = Start("ffmpeg", args.ToString());
+            var process = Start("ffmpeg", args.ToString());
             _processes.Add(process);
             _isRun = true;
             Raise(() => OperationStart?.Invoke(this));
@@ -89,8 +88,9 @@ namespace CSWebCam
         {
             if (!_isRun)
                 return;
-            _process.StandardInput.Write('q');
-            _process.StandardInput.Flush();
+            var process = _processes[_processes.Count - 1];
+            process.StandardInput.Write('q');
+            process.StandardInput.Flush();
         }
 
         public void KillAllProcesses()
