@@ -156,6 +156,8 @@ namespace CSWebCamExample
 
                 _Camera.OpenDevice(cboCamDevices.Text, cboAudioDevices.Text, saveFileDialog1.FileName);
             }
+
+            saveFileDialog1.Dispose();
         }
 
         private void cboStopCapture_Click(object sender, EventArgs e)
