@@ -218,7 +218,7 @@ Public Class frmMain
 
     End Sub
 
-    Private Async Sub boAudioDeviceDetails_Click(sender As Object, e As EventArgs) Handles cboAudioDeviceDetails.Click
+    Private Async Sub cboAudioDeviceDetails_Click(sender As Object, e As EventArgs) Handles cboAudioDeviceDetails.Click
 
         Dim result As String = Await _Camera.GetDeviceOptionsAudio(cboAudioDevices.Text)
 
