@@ -41,7 +41,7 @@ namespace CSWebCamExampleWPF
                     {
                         System.Threading.Thread.Sleep(50);
                     }
-                    catch (Exception ex)
+                    catch (Exception)
                     {
                         //Ignore error of canceling wait
                     }
