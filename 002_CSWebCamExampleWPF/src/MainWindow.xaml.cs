@@ -1,5 +1,4 @@
 using CSWebCam;
-using CSPicPreview;
 using Microsoft.Win32;
 using System;
 using System.Windows;
@@ -66,7 +65,7 @@ namespace CSWebCamExampleWPF
 
             // The preview surface must be attached before OpenDevice so frames have a target from
             // the start.
-            _Camera.SetPicView(((PreviewWPF)CameraPreviewWPF).Preview);
+            _Camera.SetPicView(CameraPreviewWPF.Preview);
             _Camera.OpenDevice(cboCamDevices.Text, cboAudioDevices.Text, "");
 
         }
@@ -125,7 +124,7 @@ namespace CSWebCamExampleWPF
                 _Camera.VideoFPS = "30";
                 _Camera.BufferSize = "100MB";
                 _Camera.DispWinPixFmt = "yuv420p";
-                _Camera.SetPicView(((PreviewWPF)CameraPreviewWPF).Preview);
+                _Camera.SetPicView(CameraPreviewWPF.Preview);
                 // A non-empty output path makes this session record to that file as well as
                 // preview; the open button passes an empty path.
                 _Camera.OpenDevice(cboCamDevices.Text, cboAudioDevices.Text, dlg.FileName);
